@@ -1,0 +1,3 @@
+Public Class donate
+
+End Class
