@@ -246,11 +246,11 @@ Public Class JobTests
                        Dim opened As Form = Nothing
                        Answer(Sub(dialog)
                                   opened = dialog
+                                  main.Timer2.Stop()
                                   Forms.donate.Close_Button.PerformClick()
                               End Sub)
                        main.Timer2.Interval = 1
                        WaitFor(Function() opened IsNot Nothing)
-                       main.Timer2.Stop()
                        Assert.Same(Forms.donate, opened)
                        WaitFor(Function() Not opened.Visible)
                    End Sub)
