@@ -58,6 +58,12 @@ Public Class JobTests
                                    For Each open As Form In New ArrayList(Application.OpenForms)
                                        If open.Modal AndAlso open.Visible Then
                                            watch.Dispose()
+                                           ' a user takes a moment too: Mono's file dialog hangs when confirmed while it still lists its folder
+                                           Dim settled As Date = Date.Now.AddMilliseconds(300)
+                                           While Date.Now < settled
+                                               Application.DoEvents()
+                                               System.Threading.Thread.Sleep(10)
+                                           End While
                                            reply(open)
                                            Exit For
                                        End If
@@ -200,8 +206,9 @@ Public Class JobTests
 
     <Fact()> _
     Public Sub CapturePhotoWritesAJpegWhereConfirmedAndNothingOnCancel()
-        Dim saved As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".jpg")
-        Dim cancelled As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".jpg")
+        Dim folder As String = System.IO.Directory.CreateDirectory(System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
+        Dim saved As String = System.IO.Path.Combine(folder, "saved.jpg")
+        Dim cancelled As String = System.IO.Path.Combine(folder, "cancelled.jpg")
         StoreKey(640, 480, Cat, 0, 0, 250, False)
         RunProgram(Sub(main)
                        WaitFor(Function() main.PictureBox1.Image.Width = 64)
@@ -217,7 +224,7 @@ Public Class JobTests
         Dim data As Byte() = System.IO.File.ReadAllBytes(saved)
         Assert.Equal(New Byte() {&HFF, &HD8}, New Byte() {data(0), data(1)})
         Assert.False(System.IO.File.Exists(cancelled))
-        System.IO.File.Delete(saved)
+        System.IO.Directory.Delete(folder, True)
     End Sub
 
     <Fact()> _
