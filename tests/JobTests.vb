@@ -3,7 +3,12 @@
 ''' form). Each test sets the registry key it starts from, and answers each modal dialog itself.
 ''' </summary>
 Public Class JobTests
-    Private Shared ReadOnly Forms As Global.WindowsApplication1.My.MyProject.MyForms = Global.WindowsApplication1.My.MyProject.Forms
+    Private Shared ReadOnly Property Forms() As Global.WindowsApplication1.My.MyProject.MyForms
+        Get
+            Return Global.WindowsApplication1.My.MyProject.Forms
+        End Get
+    End Property
+
     Private Shared ReadOnly Cat As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "cat-64x48.png")
 
     Shared Sub New()
@@ -60,10 +65,7 @@ Public Class JobTests
                                            watch.Dispose()
                                            ' a user takes a moment too: Mono's file dialog hangs when confirmed while it still lists its folder
                                            Dim settled As Date = Date.Now.AddMilliseconds(300)
-                                           While Date.Now < settled
-                                               Application.DoEvents()
-                                               System.Threading.Thread.Sleep(10)
-                                           End While
+                                           WaitFor(Function() Date.Now >= settled)
                                            reply(open)
                                            Exit For
                                        End If
