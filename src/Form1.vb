@@ -16,8 +16,11 @@ Public Class Form1
     ''' switched on, and that path requires a non-empty source.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        'reload the image
-        PictureBox1.Load()
+        'reload the image; a source that cannot be read now keeps the last picture until a later tick
+        Try
+            PictureBox1.Load()
+        Catch
+        End Try
 
         'refresh the progress bar
         If ProgressBar1.Value = ProgressBar1.Maximum Then
@@ -168,6 +171,7 @@ Public Class Form1
         'store the last-used image to registry
         TopMost = False
         FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable
+        WindowState = Windows.Forms.FormWindowState.Normal
         My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats", True).SetValue("Source", PictureBox1.ImageLocation)
         'store image width to registry
         My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats", True).SetValue("Width", Me.Width)
@@ -288,9 +292,11 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Timer2 runs every 1800000 ms (30 minutes) from load onward, whether or not refresh is on.
+    ''' Timer2 runs every 1800000 ms (30 minutes) from load onward, whether or not refresh is on. It
+    ''' pauses while the reminder is open, so the next one comes 30 minutes after it is closed.
     ''' </summary>
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
+        Timer2.Stop()
         If ToolStripMenuItem1.Checked Then
             ToolStripMenuItem1_Click(sender, New EventArgs())
             donate.ShowDialog()
@@ -298,6 +304,7 @@ Public Class Form1
         Else
             donate.ShowDialog()
         End If
+        Timer2.Start()
     End Sub
 
     ''' <summary>
@@ -327,8 +334,10 @@ Public Class Form1
         Dim myDirectory As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog1.FileName)
         ' FileName from the dialog is an absolute path, so Path.Combine returns it unchanged and
         ' the file lands where the user chose, not in the temp folder. The data is always JPEG,
-        ' whatever extension was typed.
-        PictureBox1.Image.Save(myDirectory, System.Drawing.Imaging.ImageFormat.Jpeg)
+        ' whatever extension was typed. With no picture shown there is nothing to write.
+        If PictureBox1.Image IsNot Nothing Then
+            PictureBox1.Image.Save(myDirectory, System.Drawing.Imaging.ImageFormat.Jpeg)
+        End If
     End Sub
 
     Private Sub FrequencyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FrequencyToolStripMenuItem.Click

@@ -150,6 +150,9 @@ Public Class JobTests
                        main.RefreshToolStripMenuItem.PerformClick()
                        Assert.True(main.Timer1.Enabled AndAlso main.RefreshToolStripMenuItem.Checked AndAlso main.ProgressBar1.Visible)
                        WaitFor(Function() main.ToolStripTextBox1.Text = "1 ticks")
+                       ' a source that cannot be read keeps refresh going
+                       main.PictureBox1.ImageLocation = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "no-cat-here.png")
+                       WaitFor(Function() main.ToolStripTextBox1.Text = "3 ticks")
 
                        main.RefreshToolStripMenuItem.PerformClick()
                        Assert.False(main.Timer1.Enabled OrElse main.ProgressBar1.Visible)
@@ -255,13 +258,14 @@ Public Class JobTests
                        Dim opened As Form = Nothing
                        Answer(Sub(dialog)
                                   opened = dialog
-                                  main.Timer2.Stop()
+                                  main.Timer2.Interval = 1800000
                                   Forms.donate.Close_Button.PerformClick()
                               End Sub)
                        main.Timer2.Interval = 1
                        WaitFor(Function() opened IsNot Nothing)
                        Assert.Same(Forms.donate, opened)
                        WaitFor(Function() Not opened.Visible)
+                       Assert.True(main.Timer2.Enabled)
                    End Sub)
     End Sub
 
