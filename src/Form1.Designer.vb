@@ -25,7 +25,7 @@ Partial Class Form1
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
-        Me.AllwaysOnTopToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.GeneralToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SourceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ResolutionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.X240PxToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -40,7 +40,7 @@ Partial Class Form1
         Me.CapturePhotoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.RefreshToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.FrequencyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.AlwaysOnTopToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -56,19 +56,19 @@ Partial Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AllwaysOnTopToolStripMenuItem, Me.ToolStripTextBox1})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneralToolStripMenuItem, Me.ToolStripTextBox1})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(564, 24)
         Me.MenuStrip1.TabIndex = 0
         Me.MenuStrip1.Text = "MenuStrip1"
         '
-        'AllwaysOnTopToolStripMenuItem
+        'GeneralToolStripMenuItem
         '
-        Me.AllwaysOnTopToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SourceToolStripMenuItem, Me.ResolutionToolStripMenuItem, Me.ToolStripSeparator2, Me.CapturePhotoToolStripMenuItem, Me.RefreshToolStripMenuItem, Me.ToolStripMenuItem1, Me.ToolStripSeparator1, Me.AboutToolStripMenuItem, Me.ExitToolStripMenuItem})
-        Me.AllwaysOnTopToolStripMenuItem.Name = "AllwaysOnTopToolStripMenuItem"
-        Me.AllwaysOnTopToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
-        Me.AllwaysOnTopToolStripMenuItem.Text = "&General"
+        Me.GeneralToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SourceToolStripMenuItem, Me.ResolutionToolStripMenuItem, Me.ToolStripSeparator2, Me.CapturePhotoToolStripMenuItem, Me.RefreshToolStripMenuItem, Me.AlwaysOnTopToolStripMenuItem, Me.ToolStripSeparator1, Me.AboutToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.GeneralToolStripMenuItem.Name = "GeneralToolStripMenuItem"
+        Me.GeneralToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
+        Me.GeneralToolStripMenuItem.Text = "&General"
         '
         'SourceToolStripMenuItem
         '
@@ -158,12 +158,12 @@ Partial Class Form1
         Me.FrequencyToolStripMenuItem.Size = New System.Drawing.Size(128, 22)
         Me.FrequencyToolStripMenuItem.Text = "&Frequency"
         '
-        'ToolStripMenuItem1
+        'AlwaysOnTopToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.T), System.Windows.Forms.Keys)
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(190, 22)
-        Me.ToolStripMenuItem1.Text = "Always on &top"
+        Me.AlwaysOnTopToolStripMenuItem.Name = "AlwaysOnTopToolStripMenuItem"
+        Me.AlwaysOnTopToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.T), System.Windows.Forms.Keys)
+        Me.AlwaysOnTopToolStripMenuItem.Size = New System.Drawing.Size(190, 22)
+        Me.AlwaysOnTopToolStripMenuItem.Text = "Always on &top"
         '
         'ToolStripSeparator1
         '
@@ -256,8 +256,8 @@ Partial Class Form1
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
-    Friend WithEvents AllwaysOnTopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GeneralToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlwaysOnTopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -47,15 +47,15 @@ Public Class Form1
         SplashScreen1.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub AlwaysOnTopToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlwaysOnTopToolStripMenuItem.Click
         ' Flips both the check mark and TopMost. Calling it twice restores the starting state, and
         ' other handlers rely on that to lower the window around a modal dialog and then raise it
         ' again.
-        If ToolStripMenuItem1.Checked Then
-            ToolStripMenuItem1.Checked = False
+        If AlwaysOnTopToolStripMenuItem.Checked Then
+            AlwaysOnTopToolStripMenuItem.Checked = False
             TopMost = False
         Else
-            ToolStripMenuItem1.Checked = True
+            AlwaysOnTopToolStripMenuItem.Checked = True
             TopMost = True
         End If
     End Sub
@@ -85,10 +85,10 @@ Public Class Form1
         sourceman.TextBox1.Text = PictureBox1.ImageLocation
 
         'show sources
-        If ToolStripMenuItem1.Checked Then
-            ToolStripMenuItem1_Click(sender, New EventArgs())
+        If AlwaysOnTopToolStripMenuItem.Checked Then
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs())
             sourceman.ShowDialog()
-            ToolStripMenuItem1_Click(sender, New EventArgs())
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs())
         Else
             sourceman.ShowDialog()
         End If
@@ -115,8 +115,8 @@ Public Class Form1
 
         'refresh pinned-state
         If My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats", True).GetValue("OnTop") Then
-            ToolStripMenuItem1_Click(sender, New EventArgs())
-            ToolStripMenuItem1.Checked = True
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs())
+            AlwaysOnTopToolStripMenuItem.Checked = True
         End If
 
         'load last-used image
@@ -183,7 +183,7 @@ Public Class Form1
         'store image refresh rate to registry
         My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats", True).SetValue("RefreshRate", Timer1.Interval)
         'store pinned settings to registry
-        If ToolStripMenuItem1.Checked Then
+        If AlwaysOnTopToolStripMenuItem.Checked Then
             My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats", True).SetValue("OnTop", True)
         Else
             My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats", True).SetValue("OnTop", False)
@@ -297,10 +297,10 @@ Public Class Form1
     ''' </summary>
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         Timer2.Stop()
-        If ToolStripMenuItem1.Checked Then
-            ToolStripMenuItem1_Click(sender, New EventArgs())
+        If AlwaysOnTopToolStripMenuItem.Checked Then
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs())
             donate.ShowDialog()
-            ToolStripMenuItem1_Click(sender, New EventArgs())
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs())
         Else
             donate.ShowDialog()
         End If
@@ -312,11 +312,11 @@ Public Class Form1
     ''' refresh and on-top return to their previous states.
     ''' </summary>
     Private Sub CapturePhotoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CapturePhotoToolStripMenuItem.Click
-        If ToolStripMenuItem1.Checked Then
-            ToolStripMenuItem1_Click(sender, New EventArgs())
+        If AlwaysOnTopToolStripMenuItem.Checked Then
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs())
             RefreshToolStripMenuItem_Click(sender, New EventArgs())
             SaveFileDialog1.ShowDialog()
-            ToolStripMenuItem1_Click(sender, New EventArgs())
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs())
             RefreshToolStripMenuItem_Click(sender, New EventArgs())
         Else
             RefreshToolStripMenuItem_Click(sender, New EventArgs())
@@ -346,10 +346,10 @@ Public Class Form1
 
         ' Same pattern as the other dialogs: drop on-top while the modal dialog is open, then
         ' restore it.
-        If ToolStripMenuItem1.Checked Then
-            ToolStripMenuItem1_Click(sender, New EventArgs()) 'undo always on top
+        If AlwaysOnTopToolStripMenuItem.Checked Then
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs()) 'undo always on top
             Dialog1.ShowDialog()
-            ToolStripMenuItem1_Click(sender, New EventArgs()) 'reactivate always on top
+            AlwaysOnTopToolStripMenuItem_Click(sender, New EventArgs()) 'reactivate always on top
         Else
             Dialog1.ShowDialog()
         End If

@@ -103,7 +103,7 @@ Public Class JobTests
                        Assert.Equal(New System.Drawing.Point(30, 40), main.Location)
                        Assert.Equal(Cat, main.PictureBox1.ImageLocation)
                        Assert.Equal(500, main.Timer1.Interval)
-                       Assert.True(main.TopMost AndAlso main.ToolStripMenuItem1.Checked)
+                       Assert.True(main.TopMost AndAlso main.AlwaysOnTopToolStripMenuItem.Checked)
                        ' only the width picks the preset
                        Assert.True(main.X768pxToolStripMenuItem.Checked)
                    End Sub)
@@ -194,8 +194,8 @@ Public Class JobTests
     Public Sub AlwaysOnTopTogglesAndModalDialogsLowerItForTheirTime()
         DeleteKey()
         RunProgram(Sub(main)
-                       main.ToolStripMenuItem1.PerformClick()
-                       Assert.True(main.TopMost AndAlso main.ToolStripMenuItem1.Checked)
+                       main.AlwaysOnTopToolStripMenuItem.PerformClick()
+                       Assert.True(main.TopMost AndAlso main.AlwaysOnTopToolStripMenuItem.Checked)
                        Dim onTopMeanwhile As Boolean = True
                        Answer(Sub(dialog)
                                   onTopMeanwhile = main.TopMost
@@ -203,9 +203,9 @@ Public Class JobTests
                               End Sub)
                        main.SourceToolStripMenuItem.PerformClick()
                        Assert.False(onTopMeanwhile)
-                       Assert.True(main.TopMost AndAlso main.ToolStripMenuItem1.Checked)
-                       main.ToolStripMenuItem1.PerformClick()
-                       Assert.False(main.TopMost OrElse main.ToolStripMenuItem1.Checked)
+                       Assert.True(main.TopMost AndAlso main.AlwaysOnTopToolStripMenuItem.Checked)
+                       main.AlwaysOnTopToolStripMenuItem.PerformClick()
+                       Assert.False(main.TopMost OrElse main.AlwaysOnTopToolStripMenuItem.Checked)
                    End Sub)
     End Sub
 
@@ -277,7 +277,7 @@ Public Class JobTests
                        main.SetDesktopLocation(50, 60)
                        main.PictureBox1.ImageLocation = Cat
                        main.Timer1.Interval = 750
-                       main.ToolStripMenuItem1.PerformClick()
+                       main.AlwaysOnTopToolStripMenuItem.PerformClick()
                        main.ExitToolStripMenuItem.PerformClick()
                        Assert.True(main.IsDisposed)
                    End Sub)
