@@ -43,7 +43,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub AboutToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         SplashScreen1.ShowDialog()
     End Sub
 
@@ -331,12 +331,12 @@ Public Class Form1
     ''' </summary>
     Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
         ' combine the temp directory with the chosen file name
-        Dim myDirectory As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog1.FileName)
+        Dim capturePath As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, SaveFileDialog1.FileName)
         ' FileName from the dialog is an absolute path, so Path.Combine returns it unchanged and
         ' the file lands where the user chose, not in the temp folder. The data is always JPEG,
         ' whatever extension was typed. With no picture shown there is nothing to write.
         If PictureBox1.Image IsNot Nothing Then
-            PictureBox1.Image.Save(myDirectory, System.Drawing.Imaging.ImageFormat.Jpeg)
+            PictureBox1.Image.Save(capturePath, System.Drawing.Imaging.ImageFormat.Jpeg)
         End If
     End Sub
 
