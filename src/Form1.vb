@@ -120,8 +120,7 @@ Public Class Form1
         End If
 
         'load last-used image
-        Dim source As String = My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats").GetValue("Source")
-        PictureBox1.ImageLocation = source
+        PictureBox1.ImageLocation = My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats").GetValue("Source")
 
         'refresh timer frequency from registry
         Timer1.Interval = My.Computer.Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Watch my cats").GetValue("RefreshRate")
