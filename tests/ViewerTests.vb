@@ -1,8 +1,9 @@
 ''' <summary>
-''' One test a job of the viewer, run through the program's own start (My.Application and its main
-''' form). Each test sets the registry key it starts from, and answers each modal dialog itself.
+''' One test for each thing the viewer does, run through the program's own start (My.Application
+''' and its main form). Each test sets the registry key it starts from, and answers each modal
+''' dialog itself.
 ''' </summary>
-Public Class JobTests
+Public Class ViewerTests
     Private Shared ReadOnly Property Forms() As Global.WindowsApplication1.My.MyProject.MyForms
         Get
             Return Global.WindowsApplication1.My.MyProject.Forms
